@@ -167,6 +167,9 @@ Public Partial Class RoleRights
         Display()
 
     End Sub
+    Protected Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ClearText()
+    End Sub
 #End Region
 
 #Region "Private Method"

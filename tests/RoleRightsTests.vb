@@ -75,4 +75,11 @@ Public Class RoleRightsTests
         Assert.Equal("Customers: View* Add Edit Delete", Page.Grid()(0))
     End Sub
 
+    <Fact>
+    Public Sub CancelEmptiesTheGrid()
+        Show("1", "1", "10")
+        Page.Click("btnCancel")
+        Assert.Empty(Page.Grid())
+    End Sub
+
 End Class

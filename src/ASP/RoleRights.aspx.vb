@@ -688,6 +688,7 @@ Public Class adminpanel_rolerights_aspx
         btn.ApplyStyleSheetSkin(Me)
         btn.ID = "btnCancel"
         btn.Text = "Cancel"
+        AddHandler btn.Click, AddressOf btnCancel_Click
         result = btn
         Return result
     End Function
