@@ -37,7 +37,7 @@ Public Class Browser
 
     ''' <summary>The names of the form's fields whose ID is id, in the order of the page.</summary>
     Public Function Names(ByVal id As String) As List(Of String)
-        Return Form.Keys.Concat(Regex.Matches(Html, "name=""([^""]*)""").Select(Function(m) m.Groups(1).Value)).Distinct().
+        Return Regex.Matches(Html, "name=""([^""]*)""").Select(Function(m) m.Groups(1).Value).
             Where(Function(n) n = id OrElse n.EndsWith("$" & id)).ToList()
     End Function
 
