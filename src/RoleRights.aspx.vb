@@ -237,7 +237,7 @@ Public Partial Class RoleRights
 
     ''' <summary>
     ''' A new company invalidates both the parent list and the role list, so both are rebuilt with
-    ''' "Select" (value 0) first.
+    ''' "Select" (value 0) first, and the old company's grid is emptied so that Save cannot store it.
     ''' </summary>
     Protected Sub ddlCompany_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddlCompany.SelectedIndexChanged
         FillParentObject(ddlCompany.SelectedValue)
@@ -250,6 +250,7 @@ Public Partial Class RoleRights
         ddlRole.DataTextField = "RoleTitle"
         ddlRole.DataValueField = "RoleID"
         ddlRole.DataBind()
+        ClearText()
     End Sub
 
 

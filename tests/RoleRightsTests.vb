@@ -25,8 +25,9 @@ Public Class RoleRightsTests
 
     <Fact>
     Public Sub ChoosingACompanyListsItsOwnRolesAndCategories()
-        Page.SignIn()
+        Show("1", "1", "10")
         Page.Choose("ddlCompany", "2")
+        Assert.Empty(Page.Grid())
         Assert.Equal({"Select", "Cashier", "Owner"}, Page.Options("ddlRole"))
         Assert.Equal({"Select", "Billing"}, Page.Options("ddlParent"))
         Page.Choose("ddlCompany", "1")
