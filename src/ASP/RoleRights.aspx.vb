@@ -54,7 +54,6 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control3() As SessionParameter
-        Dim result As SessionParameter
         Dim sessionParam As New SessionParameter()
         ' The select method gets Session("CompanyID") converted to Int32. If the session value is
         ' missing, the parameter is null. A non-numeric value fails conversion when the select
@@ -62,8 +61,7 @@ Public Class adminpanel_rolerights_aspx
         sessionParam.SessionField = "CompanyID"
         sessionParam.Name = "pCompanyID"
         sessionParam.Type = TypeCode.Int32
-        result = sessionParam
-        Return result
+        Return sessionParam
     End Function
 
     <DebuggerNonUserCode()> _
@@ -74,7 +72,6 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlodsList() As ObjectDataSource
-        Dim result As ObjectDataSource
         Dim ods As New ObjectDataSource()
         ' The field is assigned before the ID and properties are set, so RoleRights sees the same
         ' instance that goes into the tree.
@@ -85,23 +82,19 @@ Public Class adminpanel_rolerights_aspx
         ' name only when the select runs, so a rename fails at runtime, not at build.
         ods.TypeName = "BO_Role+ST_tblRoleDataTable"
         __BuildControl__control2(ods.SelectParameters)
-        result = ods
-        Return result
+        Return ods
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlhidFormMode() As HiddenField
-        Dim result As HiddenField
         Dim hid As New HiddenField()
         hidFormMode = hid
         hid.ID = "hidFormMode"
-        result = hid
-        Return result
+        Return hid
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControllblError() As Label
-        Dim result As Label
         Dim lbl As New Label()
         lblError = lbl
         ' The skin is applied before the properties below, so the values set here win over the
@@ -115,30 +108,25 @@ Public Class adminpanel_rolerights_aspx
         CType(lbl, IAttributeAccessor).SetAttribute("Style", "font-weight: bold")
         ' The label renders nothing until RoleRights makes it visible.
         lbl.Visible = False
-        result = lbl
-        Return result
+        Return lbl
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlLabel2() As Label
-        Dim result As Label
         Dim lbl As New Label()
         Label2 = lbl
         lbl.ApplyStyleSheetSkin(Me)
         lbl.ID = "Label2"
         lbl.Text = "Company :"
-        result = lbl
-        Return result
+        Return lbl
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control5() As ListItem
-        Dim result As ListItem
         Dim item As New ListItem()
         item.Value = "0"
         item.Text = "Select Company"
-        result = item
-        Return result
+        Return item
     End Function
 
     <DebuggerNonUserCode()> _
@@ -149,7 +137,6 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlddlCompany() As DropDownList
-        Dim result As DropDownList
         Dim ddl As New DropDownList()
         ddlCompany = ddl
         ddl.ApplyStyleSheetSkin(Me)
@@ -168,13 +155,11 @@ Public Class adminpanel_rolerights_aspx
         ' Each change of company posts the page back straight away.
         ddl.AutoPostBack = True
         __BuildControl__control4(ddl.Items)
-        result = ddl
-        Return result
+        Return ddl
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlRFVCompany() As RequiredFieldValidator
-        Dim result As RequiredFieldValidator
         Dim rfv As New RequiredFieldValidator()
         RFVCompany = rfv
         rfv.ApplyStyleSheetSkin(Me)
@@ -186,42 +171,35 @@ Public Class adminpanel_rolerights_aspx
         ' "0" is the value of the placeholder item, so choosing the placeholder counts as no
         ' selection. It must stay equal to the Value set on that item.
         rfv.InitialValue = "0"
-        result = rfv
-        Return result
+        Return rfv
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlodsCompany() As ObjectDataSource
-        Dim result As ObjectDataSource
         Dim ods As New ObjectDataSource()
         odsCompany = ods
         ods.ID = "odsCompany"
         ods.SelectMethod = "GetDataForDropDown"
         ods.TypeName = "BO_Company+tblCompanyDataTable"
-        result = ods
-        Return result
+        Return ods
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControllbl_Role() As Label
-        Dim result As Label
         Dim lbl As New Label()
         lbl_Role = lbl
         lbl.ApplyStyleSheetSkin(Me)
         lbl.ID = "lbl_Role"
         lbl.Text = "Role :"
-        result = lbl
-        Return result
+        Return lbl
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control7() As ListItem
-        Dim result As ListItem
         Dim item As New ListItem()
         item.Value = "0"
         item.Text = "Select Role"
-        result = item
-        Return result
+        Return item
     End Function
 
     <DebuggerNonUserCode()> _
@@ -232,7 +210,6 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlddlRole() As DropDownList
-        Dim result As DropDownList
         Dim ddl As New DropDownList()
         ddlRole = ddl
         ddl.ApplyStyleSheetSkin(Me)
@@ -241,13 +218,11 @@ Public Class adminpanel_rolerights_aspx
         ' Without AppendDataBoundItems, binding would clear the "Select Role" item.
         ddl.Width = New Unit(250.0, UnitType.Pixel)
         __BuildControl__control6(ddl.Items)
-        result = ddl
-        Return result
+        Return ddl
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlRF1() As RequiredFieldValidator
-        Dim result As RequiredFieldValidator
         Dim rfv As New RequiredFieldValidator()
         RF1 = rfv
         rfv.ApplyStyleSheetSkin(Me)
@@ -256,30 +231,25 @@ Public Class adminpanel_rolerights_aspx
         rfv.ErrorMessage = "*"
         ' Same rule as the company validator: "0" is the "Select Role" placeholder value.
         rfv.InitialValue = "0"
-        result = rfv
-        Return result
+        Return rfv
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlLabel1() As Label
-        Dim result As Label
         Dim lbl As New Label()
         Label1 = lbl
         lbl.ApplyStyleSheetSkin(Me)
         lbl.ID = "Label1"
         lbl.Text = "Category :"
-        result = lbl
-        Return result
+        Return lbl
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control9() As ListItem
-        Dim result As ListItem
         Dim item As New ListItem()
         item.Value = "0"
         item.Text = "Select Category"
-        result = item
-        Return result
+        Return item
     End Function
 
     <DebuggerNonUserCode()> _
@@ -290,7 +260,6 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlddlParent() As DropDownList
-        Dim result As DropDownList
         Dim ddl As New DropDownList()
         ddlParent = ddl
         ddl.ApplyStyleSheetSkin(Me)
@@ -300,13 +269,11 @@ Public Class adminpanel_rolerights_aspx
         ddl.AppendDataBoundItems = True
         ddl.Width = New Unit(250.0, UnitType.Pixel)
         __BuildControl__control8(ddl.Items)
-        result = ddl
-        Return result
+        Return ddl
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlrfv_Parent() As RequiredFieldValidator
-        Dim result As RequiredFieldValidator
         Dim rfv As New RequiredFieldValidator()
         rfv_Parent = rfv
         rfv.ApplyStyleSheetSkin(Me)
@@ -315,13 +282,11 @@ Public Class adminpanel_rolerights_aspx
         rfv.ErrorMessage = "*"
         ' "0" is the "Select Category" placeholder value. Keep the two in step.
         rfv.InitialValue = "0"
-        result = rfv
-        Return result
+        Return rfv
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlbtnShow() As Button
-        Dim result As Button
         Dim btn As New Button()
         btnShow = btn
         btn.ApplyStyleSheetSkin(Me)
@@ -330,19 +295,16 @@ Public Class adminpanel_rolerights_aspx
         ' btnShow_Click lives in RoleRights. The button causes validation by default, so the click
         ' handler runs only after the three required-field checks have been evaluated.
         AddHandler btn.Click, AddressOf btnShow_Click
-        result = btn
-        Return result
+        Return btn
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control13() As TextBox
-        Dim result As TextBox
         Dim txt As New TextBox()
         txt.TemplateControl = Me
         txt.ApplyStyleSheetSkin(Me)
         txt.ID = "TextBox1"
-        result = txt
-        Return result
+        Return txt
     End Function
 
     <DebuggerNonUserCode()> _
@@ -357,20 +319,16 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control15() As Label
-        Dim result As Label
         Dim lbl As New Label()
         lbl.TemplateControl = Me
         lbl.ApplyStyleSheetSkin(Me)
         lbl.ID = "lblObjectTitle"
         AddHandler lbl.DataBinding, AddressOf __DataBinding__control15
-        result = lbl
-        Return result
+        Return lbl
     End Function
 
     Public Sub __DataBinding__control15(ByVal sender As Object, ByVal e As EventArgs)
-        Dim container As IDataItemContainer
         Dim target As Label = CType(sender, Label)
-        container = CType(target.BindingContainer, IDataItemContainer)
         ' Eval runs only while a data item is being bound. Outside binding, the label keeps its
         ' current text.
         If Me.Page.GetDataItem() IsNot Nothing Then
@@ -381,19 +339,15 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control16() As HiddenField
-        Dim result As HiddenField
         Dim hid As New HiddenField()
         hid.TemplateControl = Me
         hid.ID = "hidObjectID"
         AddHandler hid.DataBinding, AddressOf __DataBinding__control16
-        result = hid
-        Return result
+        Return hid
     End Function
 
     Public Sub __DataBinding__control16(ByVal sender As Object, ByVal e As EventArgs)
-        Dim container As IDataItemContainer
         Dim target As HiddenField = CType(sender, HiddenField)
-        container = CType(target.BindingContainer, IDataItemContainer)
         If Me.Page.GetDataItem() IsNot Nothing Then
             ' The ID is stored as text. Readers must parse it back to a number.
             target.Value = Convert.ToString(Me.Eval("ObjectID"), CultureInfo.CurrentCulture)
@@ -420,7 +374,6 @@ Public Class adminpanel_rolerights_aspx
     ''' </summary>
     <DebuggerNonUserCode()> _
     Public Function __ExtractValues__control14(ByVal __container As Control) As IOrderedDictionary
-        Dim result As IOrderedDictionary
         Dim values As OrderedDictionary
         Dim hid As HiddenField
         Dim lbl As Label = CType(__container.FindControl("lblObjectTitle"), Label)
@@ -432,32 +385,27 @@ Public Class adminpanel_rolerights_aspx
         If hid IsNot Nothing Then
             values("ObjectID") = hid.Value
         End If
-        result = values
-        Return result
+        Return values
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control11() As TemplateField
-        Dim result As TemplateField
         Dim field As New TemplateField()
         ' The edit template has no extract method, so nothing typed into TextBox1 comes back
         ' through two-way binding.
         field.EditItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control12), Nothing)
         field.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control14), New ExtractTemplateValuesMethod(AddressOf __ExtractValues__control14))
         field.HeaderText = "Options"
-        result = field
-        Return result
+        Return field
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control19() As TextBox
-        Dim result As TextBox
         Dim txt As New TextBox()
         txt.TemplateControl = Me
         txt.ApplyStyleSheetSkin(Me)
         txt.ID = "TextBox2"
-        result = txt
-        Return result
+        Return txt
     End Function
 
     <DebuggerNonUserCode()> _
@@ -472,23 +420,19 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control23() As BoundField
-        Dim result As BoundField
         Dim field As New BoundField()
         field.DataField = "ActionTypeTitle"
         field.HeaderText = "Actions"
-        result = field
-        Return result
+        Return field
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control26() As CheckBox
-        Dim result As CheckBox
         Dim chk As New CheckBox()
         chk.TemplateControl = Me
         chk.ApplyStyleSheetSkin(Me)
         chk.ID = "CheckBox1"
-        result = chk
-        Return result
+        Return chk
     End Function
 
     <DebuggerNonUserCode()> _
@@ -503,20 +447,16 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control28() As CheckBox
-        Dim result As CheckBox
         Dim chk As New CheckBox()
         chk.TemplateControl = Me
         chk.ApplyStyleSheetSkin(Me)
         chk.ID = "chkIsInclude"
         AddHandler chk.DataBinding, AddressOf __DataBinding__control28
-        result = chk
-        Return result
+        Return chk
     End Function
 
     Public Sub __DataBinding__control28(ByVal sender As Object, ByVal e As EventArgs)
-        Dim container As IDataItemContainer
         Dim target As CheckBox = CType(sender, CheckBox)
-        container = CType(target.BindingContainer, IDataItemContainer)
         If Me.Page.GetDataItem() IsNot Nothing Then
             ' CBool throws on DBNull, so every bound row must carry a non-null IsInclude.
             target.Checked = CBool(Me.Eval("IsInclude"))
@@ -525,19 +465,15 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control29() As HiddenField
-        Dim result As HiddenField
         Dim hid As New HiddenField()
         hid.TemplateControl = Me
         hid.ID = "hidActionTypeID"
         AddHandler hid.DataBinding, AddressOf __DataBinding__control29
-        result = hid
-        Return result
+        Return hid
     End Function
 
     Public Sub __DataBinding__control29(ByVal sender As Object, ByVal e As EventArgs)
-        Dim container As IDataItemContainer
         Dim target As HiddenField = CType(sender, HiddenField)
-        container = CType(target.BindingContainer, IDataItemContainer)
         If Me.Page.GetDataItem() IsNot Nothing Then
             ' The action type ID round-trips as a string through the hidden field.
             target.Value = Convert.ToString(Me.Eval("ActionTypeID"), CultureInfo.CurrentCulture)
@@ -564,7 +500,6 @@ Public Class adminpanel_rolerights_aspx
     ''' </summary>
     <DebuggerNonUserCode()> _
     Public Function __ExtractValues__control27(ByVal __container As Control) As IOrderedDictionary
-        Dim result As IOrderedDictionary
         Dim values As OrderedDictionary
         Dim chk As CheckBox = CType(__container.FindControl("chkIsInclude"), CheckBox)
         Dim hid As HiddenField = CType(__container.FindControl("hidActionTypeID"), HiddenField)
@@ -575,20 +510,17 @@ Public Class adminpanel_rolerights_aspx
         If hid IsNot Nothing Then
             values("ActionTypeID") = hid.Value
         End If
-        result = values
-        Return result
+        Return values
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control24() As TemplateField
-        Dim result As TemplateField
         Dim field As New TemplateField()
         ' The edit template holds only CheckBox1, with no extract method, so the saved ticks can
         ' only come from the item template's chkIsInclude.
         field.EditItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control25), Nothing)
         field.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control27), New ExtractTemplateValuesMethod(AddressOf __ExtractValues__control27))
-        result = field
-        Return result
+        Return field
     End Function
 
     <DebuggerNonUserCode()> _
@@ -601,7 +533,6 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control21() As GridView
-        Dim result As GridView
         Dim gvw As New GridView()
         ' TemplateControl ties the nested grid to this page. Each gvwlist row builds its own
         ' gvwChild, and the row's naming container keeps the repeated ID unique.
@@ -613,8 +544,7 @@ Public Class adminpanel_rolerights_aspx
         ' The header is hidden, so the inner "Actions" header text never renders.
         gvw.ShowHeader = False
         __BuildControl__control22(gvw.Columns)
-        result = gvw
-        Return result
+        Return gvw
     End Function
 
     <DebuggerNonUserCode()> _
@@ -629,15 +559,13 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControl__control17() As TemplateField
-        Dim result As TemplateField
         Dim field As New TemplateField()
         field.EditItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control18), Nothing)
         ' The item template has no extract method, so gvwChild's ticks are not returned by the
         ' outer grid's extraction. They have to be read from each row's gvwChild.
         field.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control20), Nothing)
         field.HeaderText = "Actions"
-        result = field
-        Return result
+        Return field
     End Function
 
     <DebuggerNonUserCode()> _
@@ -650,7 +578,6 @@ Public Class adminpanel_rolerights_aspx
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlgvwlist() As GridView
-        Dim result As GridView
         Dim gvw As New GridView()
         gvwlist = gvw
         gvw.ApplyStyleSheetSkin(Me)
@@ -660,13 +587,11 @@ Public Class adminpanel_rolerights_aspx
         gvw.Height = New Unit(96.0, UnitType.Pixel)
         gvw.Width = New Unit(288.0, UnitType.Pixel)
         __BuildControl__control10(gvw.Columns)
-        result = gvw
-        Return result
+        Return gvw
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlbtnSave() As Button
-        Dim result As Button
         Dim btn As New Button()
         btnSave = btn
         btn.ApplyStyleSheetSkin(Me)
@@ -676,26 +601,22 @@ Public Class adminpanel_rolerights_aspx
         ' btnSave_Click lives in RoleRights. Like Show, this button causes validation, so it also
         ' depends on company, role and category being chosen.
         AddHandler btn.Click, AddressOf btnSave_Click
-        result = btn
-        Return result
+        Return btn
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlbtnCancel() As Button
-        Dim result As Button
         Dim btn As New Button()
         btnCancel = btn
         btn.ApplyStyleSheetSkin(Me)
         btn.ID = "btnCancel"
         btn.Text = "Cancel"
         AddHandler btn.Click, AddressOf btnCancel_Click
-        result = btn
-        Return result
+        Return btn
     End Function
 
     <DebuggerNonUserCode()> _
     Private Function __BuildControlpnlMain() As Panel
-        Dim result As Panel
         Dim pnl As New Panel()
         pnlMain = pnl
         pnl.TemplateControl = Me
@@ -778,8 +699,7 @@ Public Class adminpanel_rolerights_aspx
         parser.AddParsedSubObject(cancelButton)
         ' Save and Cancel are added with no literal between them, so they render side by side.
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                </td>" & vbCrLf & "            </tr>" & vbCrLf & "        </table>" & vbCrLf & "    "))
-        result = pnl
-        Return result
+        Return pnl
     End Function
 
     <DebuggerNonUserCode()> _
